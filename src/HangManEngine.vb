@@ -112,4 +112,37 @@ Public Class HangManEngine
 
     End Function
 
+    ''' <summary>
+    ''' Draws the gallows and one more part of the hanged man for each miss, scaled to the size given.
+    ''' </summary>
+    Public Function GetImage(ByVal size As Size) As Image
+        Dim bmp As New Bitmap(Math.Max(size.Width, 1), Math.Max(size.Height, 1))
+        Dim w As Single = bmp.Width / 100.0F
+        Dim h As Single = bmp.Height / 100.0F
+        Dim r As Single = 7 * Math.Min(w, h)
+        Dim neck As Single = 25 * h + 2 * r
+
+        Using g As Graphics = Graphics.FromImage(bmp), pen As New Pen(Color.Black, Math.Max(1.0F, Math.Min(w, h)))
+            g.Clear(Color.White)
+            g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+
+            'The gallows: base, post, beam and rope, below the ListBox that covers the top of the picture
+            g.DrawLine(pen, 10 * w, 95 * h, 50 * w, 95 * h)
+            g.DrawLine(pen, 20 * w, 95 * h, 20 * w, 15 * h)
+            g.DrawLine(pen, 20 * w, 15 * h, 60 * w, 15 * h)
+            g.DrawLine(pen, 60 * w, 15 * h, 60 * w, 25 * h)
+
+            'One part for each miss: head, body, arms, legs and, at the 7th, the face
+            If myMisses >= 1 Then g.DrawEllipse(pen, 60 * w - r, 25 * h, 2 * r, 2 * r)
+            If myMisses >= 2 Then g.DrawLine(pen, 60 * w, neck, 60 * w, 70 * h)
+            If myMisses >= 3 Then g.DrawLine(pen, 60 * w, neck + 5 * h, 50 * w, neck + 20 * h)
+            If myMisses >= 4 Then g.DrawLine(pen, 60 * w, neck + 5 * h, 70 * w, neck + 20 * h)
+            If myMisses >= 5 Then g.DrawLine(pen, 60 * w, 70 * h, 52 * w, 88 * h)
+            If myMisses >= 6 Then g.DrawLine(pen, 60 * w, 70 * h, 68 * w, 88 * h)
+            If myMisses >= 7 Then g.DrawArc(pen, 60 * w - r / 2, 25 * h + 1.1F * r, r, r / 2, 180, 180)
+        End Using
+
+        Return bmp
+    End Function
+
 End Class

@@ -60,12 +60,9 @@ Public Class MainForm
     End Sub
 
     Private Function NovoJogo() As Boolean
-        ' The dialog is shown and hidden first so the Focus call has a window to act on, because
-        ' ShowDialog refuses a form that is still visible.
+        ' The word box has the focus when the dialog opens.
         Dim ngd As New NewGameDialog
-        ngd.Show()
-        ngd.TextBox1.Focus()
-        ngd.Visible = False
+        ngd.ActiveControl = ngd.TextBox1
 
         If ngd.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
             ' Exit does not stop this method, so the lines below still run.

@@ -5,7 +5,6 @@ Public Class NewGameDialog
     ''' Stays Nothing unless OK accepted a word.
     ''' </summary>
     Private myWord As String
-    Private NoClose As Boolean = False
 
 
     ' obter dados da LIenha ddigitada
@@ -46,11 +45,6 @@ Public Class NewGameDialog
             MessageBox.Show("Este jogo foi adaptado por Lanvevio autor:dalnerel " & vbCrLf & "www.lanvevio.net", "Obrigado", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.DialogResult = Windows.Forms.DialogResult.Cancel
             Me.Close()
-
-        Else
-            ' Cancel_Button's DialogResult closes the form after this handler anyway, so this flag
-            ' lets FormClosing veto that one close.
-            NoClose = True
         End If
 
 
@@ -76,11 +70,8 @@ Public Class NewGameDialog
 
     End Sub
 
-    Private Sub NewGameDialog_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If NoClose Then
-            e.Cancel = True
-            ' Reset so later closes, including an accepted OK, go through.
-            NoClose = False
-        End If
+    Private Sub NewGameDialog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' Only Cancel_Button_Click closes the dialog, after the player says Yes.
+        Cancel_Button.DialogResult = Windows.Forms.DialogResult.None
     End Sub
 End Class

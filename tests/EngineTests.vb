@@ -47,11 +47,13 @@ Public Class EngineTests
 
     Private Shared Function DarkPixels(ByVal image As Image) As Integer
         Dim bmp As Bitmap = DirectCast(image, Bitmap)
+        Dim count As Integer = 0
         For x As Integer = 0 To bmp.Width - 1
             For y As Integer = 0 To bmp.Height - 1
-                If bmp.GetPixel(x, y).GetBrightness() < 0.5 Then DarkPixels += 1
+                If bmp.GetPixel(x, y).GetBrightness() < 0.5 Then count += 1
             Next
         Next
+        Return count
     End Function
 
 End Class

@@ -37,8 +37,9 @@ Public Class EngineTests
             If i = 7 Then ui.Run(Sub() hme.CheckLetter("x"c)) Else Assert.False(hme.CheckLetter("x"c))
             Dim image As Image = hme.GetImage(New Size(300, 200))
             Assert.Equal(New Size(300, 200), image.Size)
-            Assert.True(DarkPixels(image) > drawn, "miss " & i & " draws nothing new")
-            drawn = DarkPixels(image)
+            Dim more As Integer = DarkPixels(image)
+            Assert.True(more > drawn, "miss " & i & " draws nothing new")
+            drawn = more
         Next
         Assert.Equal(7, images)
         Assert.Equal(1, losses)

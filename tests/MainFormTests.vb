@@ -1,6 +1,6 @@
 Public Class MainFormTests
 
-    Private Shared Sub TypeWord(ByVal ui As Ui, ByVal word As String)
+    Friend Shared Sub TypeWord(ByVal ui As Ui, ByVal word As String)
         ui.Expect("Novo Jogo", Sub(f)
                                    CType(f, NewGameDialog).TextBox1.Text = word
                                    Ui.Click(f, "OK")
@@ -22,6 +22,16 @@ Public Class MainFormTests
             form.TextBox1.Text = letter
             Assert.Equal("", form.TextBox1.Text)
         Next
+    End Sub
+
+    ''' <summary>Guesses the letters in a round of CASAS, which must end in a new round of MOUSE.</summary>
+    Private Shared Sub GuessUntilANewRound(ByVal ui As Ui, ByVal letters As String)
+        TypeWord(ui, "mouse")
+        Play(ui, Sub(form)
+                     Guess(form, letters)
+                     Assert.Equal("_ _ _ _ _", form.Label1.Text)
+                     Assert.Equal(0, form.ListBox1.Items.Count)
+                 End Sub)
     End Sub
 
     <Fact>
@@ -83,12 +93,7 @@ Public Class MainFormTests
         Dim ui As New Ui()
         TypeWord(ui, "casas")
         ui.Expect("VOCÊ GANHOU!!!", "OK")
-        TypeWord(ui, "mouse")
-        Play(ui, Sub(form)
-                     Guess(form, "xcas")
-                     Assert.Equal("_ _ _ _ _", form.Label1.Text)
-                     Assert.Equal(0, form.ListBox1.Items.Count)
-                 End Sub)
+        GuessUntilANewRound(ui, "xcas")
     End Sub
 
     <Fact>
@@ -97,12 +102,7 @@ Public Class MainFormTests
         TypeWord(ui, "casas")
         ui.Expect("Erro", "OK")
         ui.Expect("VOCÊ PERDEU...  :(", "OK")
-        TypeWord(ui, "mouse")
-        Play(ui, Sub(form)
-                     Guess(form, "bdefghi")
-                     Assert.Equal("_ _ _ _ _", form.Label1.Text)
-                     Assert.Equal(0, form.ListBox1.Items.Count)
-                 End Sub)
+        GuessUntilANewRound(ui, "bdefghi")
     End Sub
 
 End Class

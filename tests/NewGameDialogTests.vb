@@ -7,10 +7,7 @@ Public Class NewGameDialogTests
         Dim word As String = Nothing
         ui.Expect("Novo Jogo", "Cancela")
         ui.Expect("Encerrar", "No")
-        ui.Expect("Novo Jogo", Sub(f)
-                                   CType(f, NewGameDialog).TextBox1.Text = "mouse"
-                                   Ui.Click(f, "OK")
-                               End Sub)
+        MainFormTests.TypeWord(ui, "mouse")
         ui.Run(Sub()
                    Using ngd As New NewGameDialog
                        result = ngd.ShowDialog()

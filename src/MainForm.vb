@@ -72,6 +72,7 @@ Public Class MainForm
         ListBox1.Items.Clear()
         ' Set the word before reading hme.Word, which masks the unguessed letters.
         hme.Word = ngd.NewWord
+        ngd.Dispose()
         PictureBox1.Image = hme.GetImage(PictureBox1.Size)
         Label1.Text = hme.Word
 

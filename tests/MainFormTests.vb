@@ -31,6 +31,7 @@ Public Class MainFormTests
                      Guess(form, letters)
                      Assert.Equal("_ _ _ _ _", form.Label1.Text)
                      Assert.Equal(0, form.ListBox1.Items.Count)
+                     Assert.All(ui.Answered.OfType(Of NewGameDialog)(), Sub(d) Assert.True(d.IsDisposed))
                  End Sub)
     End Sub
 

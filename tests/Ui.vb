@@ -8,6 +8,7 @@
 Friend Class Ui
 
     Private ReadOnly steps As New Queue(Of KeyValuePair(Of String, Action(Of Form)))
+    Public ReadOnly Answered As New List(Of Form)
 
     Public Sub Expect(ByVal title As String, ByVal answer As Action(Of Form))
         steps.Enqueue(New KeyValuePair(Of String, Action(Of Form))(title, answer))
@@ -53,6 +54,7 @@ Friend Class Ui
         For Each f As Form In Application.OpenForms
             If f.Visible AndAlso f.Text = steps.Peek().Key Then
                 ' Answered later from the message loop, as the timer does not tick again until this returns.
+                Answered.Add(f)
                 f.BeginInvoke(steps.Dequeue().Value, f)
                 Return
             End If

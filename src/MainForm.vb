@@ -39,21 +39,21 @@ Public Class MainForm
         TextBox1.Clear()
     End Sub
 
-    Private Sub hmd_ImageChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles hme.ImageChanged
+    Private Sub hme_ImageChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles hme.ImageChanged
         PictureBox1.Image = hme.GetImage(PictureBox1.Size)
     End Sub
 
-    Private Sub hmd_WordChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles hme.WordChanged
+    Private Sub hme_WordChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles hme.WordChanged
         Label1.Text = hme.Word
     End Sub
 
-    Private Sub hmd_PlayerLooses(ByVal sender As Object, ByVal e As System.EventArgs) Handles hme.PlayerLooses
+    Private Sub hme_PlayerLooses(ByVal sender As Object, ByVal e As System.EventArgs) Handles hme.PlayerLooses
         MessageBox.Show(String.Format("SUA CHANCE ACABOU...  A PALAVRA ERA :  {0}", hme.GetOriginalWord), _
                         "VOCÊ PERDEU...  :(", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
         NovoJogo()
     End Sub
 
-    Private Sub hmd_PlayerWins(ByVal sender As Object, ByVal e As System.EventArgs) Handles hme.PlayerWins
+    Private Sub hme_PlayerWins(ByVal sender As Object, ByVal e As System.EventArgs) Handles hme.PlayerWins
         MessageBox.Show(String.Format("VOCÊ ADIVINHOU A PALAVRA ! " & _
                                       " A PALAVRA ERA:  {0}", hme.GetOriginalWord), "VOCÊ GANHOU!!!", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information)
         NovoJogo()

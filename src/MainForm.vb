@@ -59,7 +59,7 @@ Public Class MainForm
         NovoJogo()
     End Sub
 
-    Private Function NovoJogo() As Boolean
+    Private Sub NovoJogo()
         ' The word box has the focus when the dialog opens.
         Dim ngd As New NewGameDialog
         ngd.ActiveControl = ngd.TextBox1
@@ -76,6 +76,6 @@ Public Class MainForm
         PictureBox1.Image = hme.GetImage(PictureBox1.Size)
         Label1.Text = hme.Word
 
-    End Function
+    End Sub
 
 End Class
